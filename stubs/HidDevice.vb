@@ -24,7 +24,7 @@ Public Class HidDevice
     ''' </summary>
     Public ReadOnly Property Connected As Boolean
         Get
-            Return myVendorId = 1155 And myProductId = 22352 And Not String.IsNullOrEmpty(myReportFile) AndAlso IO.File.Exists(myReportFile)
+            Return myVendorId = 1155 AndAlso myProductId = 22352 AndAlso IO.File.Exists(myReportFile)
         End Get
     End Property
 
