@@ -47,9 +47,9 @@ Public Class FrmWizardBrakeType
         Dim i As Integer
         i = 2
         While i <= inputReport(1) - 1
-            ' Each byte becomes the character with that code point, 0 to 255, with no encoding
-            ' applied.
-            value = value & ChrW(inputReport(i))
+            ' Chr maps each byte through the current code page, the reverse of the Asc that
+            ' StringToOutputReport uses.
+            value = value & Chr(inputReport(i))
             i = i + 1
         End While
 
@@ -596,8 +596,8 @@ Public Class FrmWizardBrakeType
 
         Report(1) = maxChar + 2
         For i = 0 To (maxChar - 1)
-            ' Asc returns the ANSI code of the character in the current code page, while loading
-            ' maps bytes straight to code points. The two agree only for characters below 128.
+            ' Asc returns the ANSI code of the character in the current code page, which
+            ' inputReportToString maps back with Chr.
             value = Asc(Text.Chars(i))
             Report(i + 2) = value
         Next i

@@ -243,7 +243,7 @@ Public Class ControllerTests
         RunWizard(main,
             Screen(ident, Sub()
                               ident.TextBoxVIN.Text = "VIN1"
-                              ident.TextBoxCompany.Text = "Acme"
+                              ident.TextBoxCompany.Text = "Škoda"
                               ident.TextBoxName.Text = "Jo"
                               ident.TextBoxDate.Text = "2026-12-14"
                               ident.ButtonNext.PerformClick()
@@ -260,20 +260,20 @@ Public Class ControllerTests
                              axle.ButtonOK.PerformClick()
                          End Sub))
 
-        Assert.Equal({"2 6 86 73 78 49", "3 6 65 99 109 101", "4 4 74 111", "5 12 50 48 50 54 45 49 50 45 49 52", "6 6 8 0 94 1",
+        Assert.Equal({"2 6 86 73 78 49", "3 7 138 107 111 100 97", "4 4 74 111", "5 12 50 48 50 54 45 49 50 45 49 52", "6 6 8 0 94 1",
                       "7 14 232 3 148 17 184 11 32 78 202 8 224 46", "8 14 232 3 148 17 184 11 32 78 202 8 224 46", "9 10",
                       "10 50 0 0 45 1 154 2 94 6 47 10 160 12 5 13 39 13 55 13 70 13 84 13 50 0 100 0 150 0 44 1 244 1 188 2 238 2 2 3 12 3 22 3 32 3 44 1 0 0"},
                      IO.File.ReadAllLines(controllerFile))
         Assert.Equal("Brake controller started" & Environment.NewLine, output.ToString)
 
-        ' The next Setup wizard of the same run loads back what was written.
+        ' The next Setup wizard of the same run loads back what was written, text through the same code page.
         ident.TextBoxVIN.Text = ""
         RunWizard(main,
             Screen(ident, Sub()
-                              loaded.AddRange({ident.TextBoxVIN.Text, brake.TextBoxBrakeType.Text, axle.TextBoxMinLoad_kOhm.Text})
+                              loaded.AddRange({ident.TextBoxVIN.Text, ident.TextBoxCompany.Text, brake.TextBoxBrakeType.Text, axle.TextBoxMinLoad_kOhm.Text})
                               ident.ButtonCancel.PerformClick()
                           End Sub))
-        Assert.Equal({"VIN1", "350", "4.5"}, loaded)
+        Assert.Equal({"VIN1", "Škoda", "350", "4.5"}, loaded)
     End Sub
 
     ' Text is cut to 29 characters and empty text is not written; the sixth brake sends 324 and its
