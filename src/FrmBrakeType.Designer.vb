@@ -76,6 +76,7 @@ Partial Class FrmBrakeType
         '
         'ComboBoxBrake
         '
+        Me.ComboBoxBrake.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxBrake.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!)
         Me.ComboBoxBrake.FormattingEnabled = True
         Me.ComboBoxBrake.Items.AddRange(New Object() {"Dexter DXQ electric brake one axle", "Dexter DXQ electric brake two axle", "Knott 25-4303 drum brake two axle", "Knott 30-4302 B5 drum brake one axle", "Kodiac 225 disc brake two axle", "JBC SP-012", "xxx Dexter 3 axle full trailer electric front 1x10 inch", "xxx Dexter 3 axle full trailer electric rear   2x10 inch", "Dexter 3 axle full trailer fixed weight electric  front 1x12 inch", "Dexter 3 axle full trailer fixed weight electric rear 2 x10 inch", "xxx Dexter 2 axle full trailer hydraulic 2x12 inch"})

@@ -276,8 +276,9 @@ Public Class ControllerTests
         Assert.Equal({"VIN1", "Škoda", "350", "4.5"}, loaded)
     End Sub
 
-    ' Text is cut to 29 characters and empty text is not written; the sixth brake sends 324 and its
-    ' own curve; a box that does not parse sends its default; no sensor sends 2.
+    ' Text is cut to 29 characters and empty text is not written; typing in the brake list picks the
+    ' listed brake, and the sixth brake sends 324 and its own curve; a box that does not parse sends
+    ' its default; no sensor sends 2.
     <Fact>
     Public Sub UpdateFollowsTheReportRules()
         Controller()
@@ -287,7 +288,11 @@ Public Class ControllerTests
                               ident.TextBoxVIN.Text = "ABCDEFGHIJKLMNOPQRSTUVWXYZ123456789"
                               ident.ButtonNext.PerformClick()
                           End Sub),
-            ChooseBrake(5, "2000"),
+            Screen(brake, Sub()
+                              TypeKeys(brake.ComboBoxBrake, "JBC")
+                              brake.TextBoxBrakeType.Text = "2000"
+                              brake.ButtonNext.PerformClick()
+                          End Sub),
             Screen(axle, Sub()
                              For Each box As TextBox In {axle.TextBoxMinLoad_kg, axle.TextBoxMinLoad_kOhm, axle.TextBoxMaxLoad_kg,
                                                          axle.TextBoxMaxLoad_kOhm, axle.TextBoxCalLoad_kg, axle.TextBoxCalLoad_kOhm}

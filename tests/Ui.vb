@@ -64,6 +64,15 @@ Friend Module Ui
         Return pending.Count
     End Function
 
+    ''' <summary>Types text into a control as the keyboard does: a key-down and a character message a key.</summary>
+    Public Sub TypeKeys(ByVal control As Control, ByVal text As String)
+        Dim wndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
+        For Each key As Char In text
+            wndProc.Invoke(control, New Object() {Message.Create(control.Handle, &H100, New IntPtr(AscW(Char.ToUpper(key))), IntPtr.Zero)})
+            wndProc.Invoke(control, New Object() {Message.Create(control.Handle, &H102, New IntPtr(AscW(key)), IntPtr.Zero)})
+        Next
+    End Sub
+
     Private Sub CloseMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
         For Each form As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
             ' Mono's message box keeps its text in this field.
