@@ -34,9 +34,9 @@ Public Class ControllerTests
         Return Screen(form, Sub() nextButton.PerformClick())
     End Function
 
-    Private Function ChooseBrake(ByVal index As Integer, ByVal radius As String) As (Form As Form, Act As Action)
+    Private Function ChooseBrake(ByVal choose As Action, ByVal radius As String) As (Form As Form, Act As Action)
         Return Screen(brake, Sub()
-                                 brake.ComboBoxBrake.SelectedIndex = index
+                                 choose()
                                  brake.TextBoxBrakeType.Text = radius
                                  brake.ButtonNext.PerformClick()
                              End Sub)
@@ -248,7 +248,7 @@ Public Class ControllerTests
                               ident.TextBoxDate.Text = "2026-12-14"
                               ident.ButtonNext.PerformClick()
                           End Sub),
-            ChooseBrake(8, "350 mm"),
+            ChooseBrake(Sub() brake.ComboBoxBrake.SelectedIndex = 8, "350 mm"),
             Screen(axle, Sub()
                              axle.RadioButtonPressure.PerformClick()
                              axle.TextBoxMinLoad_kg.Text = "1000"
@@ -288,11 +288,7 @@ Public Class ControllerTests
                               ident.TextBoxVIN.Text = "ABCDEFGHIJKLMNOPQRSTUVWXYZ123456789"
                               ident.ButtonNext.PerformClick()
                           End Sub),
-            Screen(brake, Sub()
-                              TypeKeys(brake.ComboBoxBrake, "JBC")
-                              brake.TextBoxBrakeType.Text = "2000"
-                              brake.ButtonNext.PerformClick()
-                          End Sub),
+            ChooseBrake(Sub() TypeKeys(brake.ComboBoxBrake, "JBC"), "2000"),
             Screen(axle, Sub()
                              For Each box As TextBox In {axle.TextBoxMinLoad_kg, axle.TextBoxMinLoad_kOhm, axle.TextBoxMaxLoad_kg,
                                                          axle.TextBoxMaxLoad_kOhm, axle.TextBoxCalLoad_kg, axle.TextBoxCalLoad_kOhm}
