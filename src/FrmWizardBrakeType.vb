@@ -1,7 +1,5 @@
 Option Explicit On
 
-Imports System.Deployment.Application
-
 ''' <summary>
 ''' Main form. Connects to the brake controller over HID, loads its stored settings into the three
 ''' wizard screens, steps through them, and writes the result back.
@@ -60,7 +58,6 @@ Public Class FrmWizardBrakeType
         ' Both buffers have 51 bytes (indexes 0 to 50) and are reused for every exchange. The
         ' largest report, the curve, fills indexes 0 to 49.
         Dim inputReport() As Byte = New Byte(50) {}
-        Dim strTemp As String
         Dim outputReport() As Byte = New Byte(50) {}
         Dim dialogResult As System.Windows.Forms.DialogResult
         Dim wizardScreen As WizardScreens
@@ -80,10 +77,8 @@ Public Class FrmWizardBrakeType
 
         ' Load settings from brake controller
         Dim loadStep As Byte
-        loadStep = 2
         For loadStep = 2 To 10
-            strTemp = "ButtonSetupWizard_Click (load: " + loadStep.ToString + ")"
-            Debug.Print(strTemp)
+            Debug.Print("ButtonSetupWizard_Click (load: " + loadStep.ToString + ")")
 
             ' Byte 0 selects the setting to read. For the load requests only bytes 0 and 1 are
             ' set.
@@ -98,17 +93,13 @@ Public Class FrmWizardBrakeType
             myHidDevice.ExchangeInputAndOutputReports(outputReport, inputReport)
             ' The reply's own id picks the field it fills, not the id that was requested.
             If inputReport(0) = 2 Then     ' Brake VIN
-                strTemp = inputReportToString(inputReport)
-                FrmIdentification.TextBoxVIN.Text = strTemp
+                FrmIdentification.TextBoxVIN.Text = inputReportToString(inputReport)
             ElseIf inputReport(0) = 3 Then     ' Brake company
-                strTemp = inputReportToString(inputReport)
-                FrmIdentification.TextBoxCompany.Text = strTemp
+                FrmIdentification.TextBoxCompany.Text = inputReportToString(inputReport)
             ElseIf inputReport(0) = 4 Then     ' Brake operator name
-                strTemp = inputReportToString(inputReport)
-                FrmIdentification.TextBoxName.Text = strTemp
+                FrmIdentification.TextBoxName.Text = inputReportToString(inputReport)
             ElseIf inputReport(0) = 5 Then     ' Configuration date
-                strTemp = inputReportToString(inputReport)
-                FrmIdentification.TextBoxDate.Text = strTemp
+                FrmIdentification.TextBoxDate.Text = inputReportToString(inputReport)
             ElseIf inputReport(0) = 6 Then     ' Brake type
                 Dim value As Integer
                 ' 16-bit values are little-endian, low byte first. For example, bytes 208, 7 give
@@ -142,8 +133,7 @@ Public Class FrmWizardBrakeType
                 FrmAxleLoad.TextBoxCalLoad_kOhm.Text = (value / 1000).ToString
             ElseIf inputReport(0) = 8 Then     ' Not used
             ElseIf inputReport(0) = 9 Then     ' Pin config
-                strTemp = "InputReport 9: " + inputReport(1).ToString
-                Debug.Print(strTemp)
+                Debug.Print("InputReport 9: " + inputReport(1).ToString)
                 Dim config As Byte
                 config = inputReport(1)
                 ' Bit 4 is tested first, so it wins over bit 8 if both are set. Bit 16 matters
@@ -176,8 +166,6 @@ Public Class FrmWizardBrakeType
                     FrmAxleLoad.TextBoxCalLoad_kOhm.Hide()
                 End If
             ElseIf inputReport(0) = 10 Then    ' Reserved
-                Dim stopper As Integer
-                stopper = 10
             End If
         Next loadStep
 
@@ -216,13 +204,11 @@ Public Class FrmWizardBrakeType
                 If dialogResult = Windows.Forms.DialogResult.OK Then
                     ' Send setup to brake controller
                     Dim writeStep As Byte
-                    writeStep = 2
                     ' Writes reports 2 to 10 in the same order as the load. The reply to each
                     ' write is received into inputReport but never examined.
                     For writeStep = 2 To 10
                         outputReport(0) = writeStep
-                        strTemp = "ButtonSetupWizard_Click (save: " + writeStep.ToString + ")"
-                        Debug.Print(strTemp)
+                        Debug.Print("ButtonSetupWizard_Click (save: " + writeStep.ToString + ")")
 
                         If outputReport(0) = 2 Then        ' Brake VIN
                             StringToOutputReport(FrmIdentification.TextBoxVIN.Text, outputReport)
