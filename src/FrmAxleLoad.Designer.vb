@@ -38,7 +38,7 @@ Partial Class FrmAxleLoad
         Me.RadioButtonPotmeter = New System.Windows.Forms.RadioButton()
         Me.RadioButtonPressure = New System.Windows.Forms.RadioButton()
         Me.RadioButtonNone = New System.Windows.Forms.RadioButton()
-        Me.Label1 = New System.Windows.Forms.Label()
+        Me.LabelLoadSensor = New System.Windows.Forms.Label()
         Me.TextBoxCalLoad_kg = New System.Windows.Forms.TextBox()
         Me.RadioButtonAngle = New System.Windows.Forms.RadioButton()
         Me.SuspendLayout()
@@ -196,15 +196,15 @@ Partial Class FrmAxleLoad
         Me.RadioButtonNone.Text = "None"
         Me.RadioButtonNone.UseVisualStyleBackColor = True
         '
-        'Label1
+        'LabelLoadSensor
         '
-        Me.Label1.AutoSize = True
-        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label1.Location = New System.Drawing.Point(588, 17)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(146, 29)
-        Me.Label1.TabIndex = 35
-        Me.Label1.Text = "Load sensor"
+        Me.LabelLoadSensor.AutoSize = True
+        Me.LabelLoadSensor.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LabelLoadSensor.Location = New System.Drawing.Point(588, 17)
+        Me.LabelLoadSensor.Name = "LabelLoadSensor"
+        Me.LabelLoadSensor.Size = New System.Drawing.Size(146, 29)
+        Me.LabelLoadSensor.TabIndex = 35
+        Me.LabelLoadSensor.Text = "Load sensor"
         '
         'TextBoxCalLoad_kg
         '
@@ -237,7 +237,7 @@ Partial Class FrmAxleLoad
         Me.Controls.Add(Me.RadioButtonPressure)
         Me.Controls.Add(Me.RadioButtonNone)
         Me.Controls.Add(Me.RadioButtonPotmeter)
-        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.LabelLoadSensor)
         Me.Controls.Add(Me.LabelLoadResistance)
         Me.Controls.Add(Me.LabelLoadMass)
         Me.Controls.Add(Me.TextBoxCalLoad_kOhm)
@@ -279,7 +279,7 @@ Partial Class FrmAxleLoad
     Friend WithEvents RadioButtonPotmeter As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButtonPressure As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButtonNone As System.Windows.Forms.RadioButton
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents LabelLoadSensor As System.Windows.Forms.Label
     Friend WithEvents TextBoxCalLoad_kg As System.Windows.Forms.TextBox
     Friend WithEvents RadioButtonAngle As System.Windows.Forms.RadioButton
 End Class
