@@ -127,7 +127,7 @@ Public Class FrmAxleLoad
 
     End Sub
 
-    Private Sub TextBoxMaxLoad_kOhm_Validated(sender As Object, e As EventArgs) Handles TextBoxCalLoad_kOhm.Validated
+    Private Sub TextBoxMaxLoad_kOhm_Validated(sender As Object, e As EventArgs) Handles TextBoxMaxLoad_kOhm.Validated
 
     End Sub
 
