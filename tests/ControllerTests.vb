@@ -1,8 +1,8 @@
 Imports Xunit
 
 ''' <summary>
-''' The jobs that run through the brake controller, each with BRAKE_CONTROLLER pointing at a file
-''' that the test writes.
+''' What the program does through the brake controller, each test with BRAKE_CONTROLLER pointing
+''' at a file that the test writes.
 ''' </summary>
 Public Class ControllerTests
     Implements IDisposable
